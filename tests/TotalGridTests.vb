@@ -13,8 +13,8 @@ Public Class TotalGridTests
         Return t
     End Function
 
-    Private Shared Function Shown(grid As totalGrid, width As Integer) As Form
-        Dim form As New Form With {.Width = width, .Height = 300}
+    Private Shared Function Shown(grid As totalGrid) As Form
+        Dim form As New Form With {.Width = 900, .Height = 300}
         grid.Dock = DockStyle.Fill
         form.Controls.Add(grid)
         form.Show()
@@ -25,7 +25,7 @@ Public Class TotalGridTests
     Public Sub HeadersFollowTheModeChosenAtConstruction()
         Dim summary As New totalGrid("Итоги")
         Dim contracts As New totalGrid("Договоры")
-        Using f1 = Shown(summary, 900), f2 = Shown(contracts, 900)
+        Using f1 = Shown(summary), f2 = Shown(contracts)
             summary.DataSource = Table(5)
             contracts.DataSource = Table(7)
             Assert.Equal("Наименование лесничества", summary.Columns(0).HeaderText)
@@ -40,7 +40,7 @@ Public Class TotalGridTests
     <Fact>
     Public Sub ColumnWidthsFollowTheGridWidth()
         Dim grid As New totalGrid("Итоги")
-        Using form = Shown(grid, 900)
+        Using form = Shown(grid)
             grid.DataSource = Table(5)
             Dim scrollWidth = grid.Controls.OfType(Of VScrollBar)().Single().Width
             For Each formWidth In {900, 1300}
@@ -58,7 +58,7 @@ Public Class TotalGridTests
     <Fact>
     Public Sub VerticalScrollBarStaysVisibleWhenAllRowsFit()
         Dim grid As New totalGrid("Итоги")
-        Using form = Shown(grid, 900)
+        Using form = Shown(grid)
             grid.DataSource = Table(5)
             grid.Refresh()
             Assert.True(grid.Controls.OfType(Of VScrollBar)().Single().Visible)
