@@ -85,7 +85,7 @@ Public Class totalGrid
             Columns(0).Width = 180
 
             Dim sectionSize As Integer =
-                       CInt((Me.Width - BORDERWIDTH - Columns(0).Width - VerticalScrollBar.Width) / (Columns.Count - 1))
+                       CInt((Me.Width - BORDERWIDTH - Columns(0).Width - VerticalScrollBar.Width) / Math.Max(Columns.Count - 1, 1))
             Console.WriteLine("RESIZE     width: {0}   cntColumns: {1} ({2}:{3})", Me.Width.ToString(), Columns.Count,
                               Me.Width - BORDERWIDTH - Columns(0).Width - VerticalScrollBar.Width, sectionSize)
             For i As Integer = 1 To Columns.Count - 1

@@ -50,6 +50,9 @@ Public Class TotalGridTests
                 Assert.All(grid.Columns.Cast(Of DataGridViewColumn)().Skip(1), Sub(c) Assert.Equal(section, c.Width))
             Next
 
+            grid.DataSource = Table(1)
+            Assert.Equal(180, grid.Columns(0).Width)
+
             grid.DataSource = Nothing
             Assert.Equal(0, grid.Columns.Count)
         End Using
