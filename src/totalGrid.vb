@@ -16,8 +16,8 @@ Public Class totalGrid
         Get
             Return MODE_
         End Get
-        Set(ByVal my_pen As String)
-            MODE_ = my_pen
+        Set(ByVal value As String)
+            MODE_ = value
         End Set
     End Property
 
