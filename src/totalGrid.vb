@@ -25,12 +25,12 @@ Public Class totalGrid
     ''' Used only when the constructor gets "Итоги". Headers are matched by index, so the bound data
     ''' may have at most as many columns as the chosen list.
     ''' </summary>
-    Private nameHeaders_1 As New List(Of String)() From {
+    Private nameHeadersTotals As New List(Of String)() From {
           "Наименование лесничества",
           "Количество договоров из 6 ОИП, в шт", "Площадь договоров из 6 ОИП, в га",
           "Количество договоров по сервитуту, в шт", "Площадь договоров по сервитуту, в га"
        }
-    Private nameHeaders_2 As New List(Of String)() From {
+    Private nameHeadersContracts As New List(Of String)() From {
           "Наименование лесничества", "Номер договора", "Дата договора",
           "Заготовка древесины от других видов(1), всего," & vbCrLf & "тыс м3",
           "Заготовка древесины от других видов(1), хвойное, " & vbCrLf & "тыс м3",
@@ -70,7 +70,7 @@ Public Class totalGrid
 
         MODE_ = mode_val
         ' The header list is fixed here. Setting mode later does not switch it.
-        nameHeaders = IIf(mode_val = "Итоги", nameHeaders_1, nameHeaders_2)
+        nameHeaders = IIf(mode_val = "Итоги", nameHeadersTotals, nameHeadersContracts)
     End Sub
     Private Sub ShowScrollBars(sender As Object, e As EventArgs)
         If Not VerticalScrollBar.Visible Then
